@@ -216,7 +216,7 @@ Public Class CoreList
         Catch
         End Try
         ' Escaping encodes characters such as "/", ":" and space in the stored timestamp.
-        Dim requestUrl As String = $"https://cores.example/api/api_get_cores.php?last_update={Uri.EscapeDataString(logText)}"
+        Dim requestUrl As String = $"{INI.API_GET_CORES_URL}?last_update={Uri.EscapeDataString(logText)}"
 
         Using client As New HttpClient()
             Try

@@ -433,7 +433,7 @@ Public Class Form1
             Else
                 tr(0, 0).Expand()
             End If
-            If trN(0, 0, 6) > trN(0, 0, 9) Then                 '最低Lv以下なら赤色に
+            If CInt(trN(0, 0, 6)) > CInt(trN(0, 0, 9)) Then                 '最低Lv以下なら赤色に
                 tr(0, 0).ForeColor = colorLowlv
             Else
                 tr(0, 0).ForeColor = colorNmllv
@@ -487,7 +487,7 @@ Public Class Form1
                         Else
                             tr(templvl, maindata).Expand()
                         End If
-                        If trN(templvl, maindata, 6) > trN(templvl, maindata, 9) Then         '最低Lv以下なら赤色に
+                        If CInt(trN(templvl, maindata, 6)) > CInt(trN(templvl, maindata, 9)) Then         '最低Lv以下なら赤色に
                             tr(templvl, maindata).ForeColor = colorLowlv
                         End If
                         maindata = maindata + stepValue
@@ -522,7 +522,7 @@ Public Class Form1
                         Else
                             tr(templvl, maindata).Expand()
                         End If
-                        If trN(templvl, maindata, 6) > trN(templvl, maindata, 9) Then         '最低Lv以下なら赤色に
+                        If CInt(trN(templvl, maindata, 6)) > CInt(trN(templvl, maindata, 9)) Then         '最低Lv以下なら赤色に
                             tr(templvl, maindata).ForeColor = colorLowlv
                         End If
                         maindata = maindata + stepValue
@@ -650,7 +650,7 @@ Public Class Form1
                         Else
                             myText(X, Y, tmp).BackColor = Color.Pink
                         End If
-                        If trN(X, Y, 6) > trN(X, Y, 9) Then                 '最低Lv以下なら赤色に
+                        If CInt(trN(X, Y, 6)) > CInt(trN(X, Y, 9)) Then                 '最低Lv以下なら赤色に
                             myText(X, Y, tmp).ForeColor = colorLowlv
                         End If
                 End Select
@@ -865,7 +865,7 @@ Public Class Form1
                         myText(X, Y, tmp).Text = trN(X, Y, 8)
                     Case Else
                         myText(X, Y, tmp).Text = trN(X, Y, 9)
-                        If trN(X, Y, 6) > trN(X, Y, 9) Then
+                        If CInt(trN(X, Y, 6)) > CInt(trN(X, Y, 9)) Then
                             myText(X, Y, tmp).ForeColor = colorLowlv
                         Else
                             myText(X, Y, tmp).ForeColor = colorNmllv
@@ -926,6 +926,56 @@ Public Class Form1
         End Try
     End Sub
 
+    '('20240916
+    '必要コアの抽出
+    Private Sub TreePosition_CoreList()
+        ' Uses the same walk as TreePosition, so the cores under a completed core are passed over,
+        ' and lists each core that is not completed and is at most ListLowLevel or drop-only, one
+        ' line per name with its count. The last line is left empty to end the list.
+        Try
+            Dim Snum As Integer = 0
+            Dim Xtmp As Integer = 0
+            Dim Ytmp(11) As Integer
+            Dim StartX As Integer = 0
+            Array.Clear(creatList, 0, creatList.Length)
+
+            For Each allNode As TreeNode In GetAllNodes(tvMix.Nodes)
+                Snum = CountChar(allNode.FullPath, "\")
+                If Snum <> 0 Then
+                    If Snum > Xtmp Then
+                        Ytmp(Snum) = Ytmp(Snum - 1)
+                    Else
+                        Ytmp(Snum) = Ytmp(Snum) + (2 ^ (fl - Snum))
+                        If Snum <= StartX Then
+                            StartX = 0
+                        End If
+                    End If
+                End If
+                If StartX = 0 And trN(Snum, Ytmp(Snum), 10) = "0" Then
+                    If CInt(trN(Snum, Ytmp(Snum), 6)) <= ListLowLevel Or trN(Snum, Ytmp(Snum), 5) = "1" Then
+                        Dim i As Integer = 0
+                        Do Until creatList(0, i) = "" Or creatList(0, i) = trN(Snum, Ytmp(Snum), 0)
+                            i += 1
+                        Loop
+                        If creatList(0, i) <> "" Then
+                            creatList(1, i) = CInt(creatList(1, i)) + 1
+                        ElseIf i < creatList.GetLength(1) - 1 Then
+                            creatList(0, i) = trN(Snum, Ytmp(Snum), 0)
+                            creatList(1, i) = 1
+                            creatList(2, i) = trN(Snum, Ytmp(Snum), 5)
+                        End If
+                    End If
+                End If
+                If Snum <> 0 And StartX = 0 And trN(Snum, Ytmp(Snum), 10) <> "0" Then
+                    StartX = Snum
+                End If
+                Xtmp = Snum
+            Next
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
     '('20230809
     'ツリーリフレッシュ
     Private Sub TreeRefrash()
@@ -938,7 +988,7 @@ Public Class Form1
             Else
                 tr(0, 0).BackColor = colorNormal                '完成色を無くす
             End If
-            If trN(0, 0, 6) > trN(0, 0, 9) Then                 '最低Lv以下なら赤色に
+            If CInt(trN(0, 0, 6)) > CInt(trN(0, 0, 9)) Then                 '最低Lv以下なら赤色に
                 tr(0, 0).ForeColor = colorLowlv
             Else
                 tr(0, 0).ForeColor = colorNmllv
@@ -964,7 +1014,7 @@ Public Class Form1
                         Else
                             tr(templvl, maindata).BackColor = colorNormal                   '完成色を無くす
                         End If
-                        If trN(templvl, maindata, 6) > trN(templvl, maindata, 9) Then       '最低Lv以下なら赤色に
+                        If CInt(trN(templvl, maindata, 6)) > CInt(trN(templvl, maindata, 9)) Then       '最低Lv以下なら赤色に
                             tr(templvl, maindata).ForeColor = colorLowlv
                         Else
                             tr(templvl, maindata).ForeColor = colorNmllv
@@ -979,7 +1029,7 @@ Public Class Form1
                         Else
                             tr(templvl, maindata).BackColor = colorNormal                   '完成色を無くす
                         End If
-                        If trN(templvl, maindata, 6) > trN(templvl, maindata, 9) Then       '最低Lv以下なら赤色に
+                        If CInt(trN(templvl, maindata, 6)) > CInt(trN(templvl, maindata, 9)) Then       '最低Lv以下なら赤色に
                             tr(templvl, maindata).ForeColor = colorLowlv
                         Else
                             tr(templvl, maindata).ForeColor = colorNmllv
@@ -1525,7 +1575,7 @@ Public Class Form1
                 Dim order1 As Integer = ae2                        '上需要数
                 Dim subv As Integer = 2 ^ (fl - templvl + 1)        '前の段から子を算出する変数
 
-                For subdata As Double = 0 To (2 ^ (templvl - ae1)) - 1
+                For subdata As Double = 0 To (2 ^ (templvl - ae1 - 1)) - 1
                     If trN(templvl - 1, order1, 0) <> "" And trN(templvl - 1, order1, 5) = "0" Then       'one
                         Dim CorePreSearch As Integer = 1
                         Dim CoreSearch As Integer = 1
@@ -1977,7 +2027,7 @@ Creater:renlavia
         Catch ex As Exception
         End Try
 
-        Dim url As String = String.Format("{0}?last_update={1}", "https://cores.example/api/api_get_cores.php", Uri.EscapeDataString(lastUpdate))
+        Dim url As String = String.Format("{0}?last_update={1}", INI.API_GET_CORES_URL, Uri.EscapeDataString(lastUpdate))
         Using client As New HttpClient()
             Try
                 Dim response As HttpResponseMessage = Await client.GetAsync(url)
