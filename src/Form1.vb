@@ -951,8 +951,10 @@ Public Class Form1
                         End If
                     End If
                 End If
-                If StartX = 0 And trN(Snum, Ytmp(Snum), 10) = "0" Then
-                    If CInt(trN(Snum, Ytmp(Snum), 6)) <= ListLowLevel Or trN(Snum, Ytmp(Snum), 5) = "1" Then
+                If StartX = 0 Then
+                    If trN(Snum, Ytmp(Snum), 10) <> "0" Then
+                        StartX = Snum
+                    ElseIf CInt(trN(Snum, Ytmp(Snum), 6)) <= ListLowLevel Or trN(Snum, Ytmp(Snum), 5) = "1" Then
                         Dim i As Integer = 0
                         Do Until creatList(0, i) = "" Or creatList(0, i) = trN(Snum, Ytmp(Snum), 0)
                             i += 1
@@ -965,9 +967,6 @@ Public Class Form1
                             creatList(2, i) = trN(Snum, Ytmp(Snum), 5)
                         End If
                     End If
-                End If
-                If Snum <> 0 And StartX = 0 And trN(Snum, Ytmp(Snum), 10) <> "0" Then
-                    StartX = Snum
                 End If
                 Xtmp = Snum
             Next
