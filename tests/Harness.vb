@@ -76,13 +76,14 @@ Friend Module Harness
         Return o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
     End Function
 
-    ' Runs act; each window that opens meanwhile is handed to answer, or by default answered Yes.
+    ' Runs act; each window that opens meanwhile over the main window is handed to answer, or by
+    ' default answered Yes. The main window itself is never answered.
     Sub Answering(act As Action, Optional answer As Action(Of Form) = Nothing)
         Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If d.Visible AndAlso seen.Add(d) Then
+                                   If d.Visible AndAlso TypeOf d IsNot Form1 AndAlso seen.Add(d) Then
                                        If answer Is Nothing Then d.DialogResult = DialogResult.Yes Else answer(d)
                                    End If
                                Next
