@@ -187,6 +187,8 @@ Public Class CoreList
         Dim view As DataView = dt.DefaultView
         ' Doubled quotes keep the text inside the RowFilter string literal.
         Dim searchText As String = txtCoreName.Text.Replace("'", "''") ' シングルクォート対策
+        ' Brackets make [, ], * and % match as themselves in LIKE.
+        searchText = System.Text.RegularExpressions.Regex.Replace(searchText, "[\[\]*%]", "[$0]")
 
         view.RowFilter = String.Format("作成コア LIKE '%{0}%' OR メインコア LIKE '%{1}%' OR サブコア LIKE '%{2}%'", searchText, searchText, searchText)
     End Sub

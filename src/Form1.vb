@@ -18,7 +18,7 @@ Public Class Form1
     Public CreatCoreName As String = ""
     Public ChangeCoreName() As String = {"", "", ""}
     ''' <summary>
-    ''' Number of tree levels; SetupImport replaces it from the settings file.
+    ''' Number of tree levels; SetupImport replaces it from the settings file until a tree is built.
     ''' </summary>
     Private fl As Integer = 9
     Private ImageList As ImageList
@@ -118,8 +118,9 @@ Public Class Form1
                     Next
                 End Using
                 ' Values are converted implicitly. A bad value throws into the empty Catch,
-                ' keeping whatever was already applied.
-                fl = SetData(0)
+                ' keeping whatever was already applied. A built tree keeps the depth it was built
+                ' with, and tr and trN hold no deeper level than 9.
+                If CreatFlag = 0 And CInt(SetData(0)) <= tr.GetUpperBound(0) Then fl = SetData(0)
                 If SetData(1) = "1" Then
                     Me.WindowState = FormWindowState.Maximized
                 Else
@@ -249,7 +250,7 @@ Public Class Form1
         Dim g As Graphics = Graphics.FromImage(thumbnail)
 
         ' キャンパスを白で塗りつぶす
-        g.FillRectangle(New SolidBrush(Color.White), 0, 0, w, h)
+        g.FillRectangle(Brushes.White, 0, 0, w, h)
 
         ' 元の画像のアスペクト比を計算
         Dim ws As Double = CType(w, Double) / CType(image.Width, Double)
@@ -744,7 +745,7 @@ Public Class Form1
                 ytmpP = Snum
                 cnt += 1
                 ' Capped at 80, the value the caller sets next.
-                Dim tmp As Integer = CInt(15 + 65 * cnt / tvMix.Nodes.Count)  '最大80
+                Dim tmp As Integer = CInt(15 + 65 * cnt / tvMix.GetNodeCount(True))  '最大80
                 If tmp > 80 Then
                     pbCreat.Value = 80
                 Else
@@ -1096,9 +1097,10 @@ Public Class Form1
                         Maxlvl(1) = CInt(trN(fl - templvl, maindata, 8))
                         Maxlvl(2) = CInt(trN(fl - templvl, maindata, 9))
                         ' The limit level is capped at base + 75, and the capped value is written
-                        ' back into trN.
+                        ' back into trN and used below.
                         If Minlvl(0) + 75 < Maxlvl(0) Then
                             trN(fl - templvl, maindata, 7) = CInt(Minlvl(0) + 75)
+                            Maxlvl(0) = Minlvl(0) + 75
                         End If
                         ' The level fed into the formula is the training level once it has reached
                         ' the base, capped at the limit with the cap written back. Failing that it
@@ -1137,6 +1139,7 @@ Public Class Form1
                         subMaxlvl(2) = CInt(trN(fl - templvl, subdata, 9))
                         If subMinlvl(0) + 75 < subMaxlvl(0) Then
                             trN(fl - templvl, subdata, 7) = CInt(subMinlvl(0) + 75)
+                            subMaxlvl(0) = subMinlvl(0) + 75
                         End If
                         If subMinlvl(0) <= subMaxlvl(1) Then
                             If subMaxlvl(1) > subMaxlvl(0) Then
@@ -1174,6 +1177,12 @@ Public Class Form1
     '個値読み込み
     Private Sub LevelImport()
         Try
+            ' The root is read on its own because the loop below covers levels fl down to 1 in
+            ' main/sub pairs.
+            If trN(0, 0, 0) <> "" Then
+                trN(0, 0, 7) = myText(0, 0, 1).Text
+                trN(0, 0, 8) = myText(0, 0, 2).Text
+            End If
             'レベリング
             For templvl = 0 To fl - 1
                 Dim Interval As Integer = 2 ^ (fl - templvl - 1)
@@ -1524,6 +1533,19 @@ Public Class Form1
                 Exit For
             End If
             ytmpP = Snum
+        Next
+        ' The selected core's old subtree is cleared first, so that the slots the new recipe leaves
+        ' blank keep neither the levels and flags nor the panels of the cores that stood there.
+        For templvl As Integer = Snum + 1 To fl - 1
+            For maindata As Integer = Ytmp(Snum) To Ytmp(Snum) + (2 ^ (fl - Snum)) - 1
+                For subdata As Integer = 0 To trN.GetLength(2) - 1
+                    trN(templvl, maindata, subdata) = Nothing
+                Next
+                If myPanel(templvl, maindata) IsNot Nothing Then
+                    myPanel(templvl, maindata).Dispose()
+                    myPanel(templvl, maindata) = Nothing
+                End If
+            Next
         Next
         For tmp As Integer = 0 To 1
 

@@ -34,9 +34,9 @@ Public Class GearList
         dgvList.Rows.Clear()
         Cnt = 0
 
-        ' The first empty name ends the list, so later rows are neither shown nor kept on the next
-        ' save.
-        Do While f(0, Cnt) <> ""     '空白まで行を追加
+        ' Rows are added up to the last one with a name, so a row whose name is still empty does
+        ' not end the list.
+        Do While Enumerable.Range(Cnt, f.GetLength(1) - Cnt).Any(Function(r) f(0, r) <> "")     '空白まで行を追加
             dgvList.Rows.Add()
             For i = 0 To 8
                 dgvList.Item(i, Cnt).Value = f(i, Cnt)
@@ -90,10 +90,10 @@ Public Class GearList
     '''! 行削除
     ''' </summary>
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
-        Dim index As Integer = 0
+        Dim index As Integer = If(dgvList.CurrentCell Is Nothing, 0, dgvList.CurrentCell.RowIndex)
         Dim row As DataGridViewRow
 
-        ' Only the first selected row is used; with none selected, row 0 is.
+        ' Only the first selected row is used; with none selected, the current cell's row is.
         For Each row In dgvList.SelectedRows
             index = row.Index
             Exit For

@@ -16,7 +16,7 @@ Public Class MixChange
     ''' </summary>
     Dim CoreList(10, 10000) As String
     Dim List(2, 10) As String
-    Dim flag As Integer = 0
+    Dim flag As Integer = -1
 
 
     Dim radioButtons() As RadioButton ' すべてのラジオボタンを含む配列
@@ -36,7 +36,7 @@ Public Class MixChange
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("DATファイルの読み込みに失敗しました: " & ex.Message)
         End Try
     End Sub
 
@@ -73,7 +73,7 @@ Public Class MixChange
                     List(1, d) = CoreList(3, c)
                     radioButtons(d).Text = List(0, d) & " + " & List(1, d)
                     ' Preselects the recipe already recorded in changeList; flag keeps its index
-                    ' and stays 0 when none matches.
+                    ' and stays -1 when none matches.
                     If changeList(1) = List(0, d) And changeList(2) = List(1, d) Then
                         flag = d
                         radioButtons(d).Checked = True

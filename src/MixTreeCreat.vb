@@ -50,8 +50,8 @@ Public Class MixTreeCreat
     End Sub
 
     Private Sub btnCreat_Click(sender As Object, e As EventArgs) Handles btnCreat.Click
-        ' Typed text must match a listed name exactly, case included.
-        If Array.IndexOf(CoreName, cbCreatCore.Text) >= 0 Then
+        ' Typed text must match a listed name exactly, case included, and must not be empty.
+        If cbCreatCore.Text <> "" And Array.IndexOf(CoreName, cbCreatCore.Text) >= 0 Then
             CType(Owner, Form1).CreatCoreName = cbCreatCore.Text
             Close()
         Else

@@ -41,6 +41,10 @@ Public Class MainWindowTests
         Assert.Equal("72", Field(f, "trN")(0, 0, 9))
         Assert.Equal(Color.Red, f.tvMix.Nodes(0).ForeColor)
         Assert.Equal(Color.Red, Field(f, "myText")(0, 0, 3).ForeColor)
+        ' Recalculating colours the tree and the panel by the same rule.
+        f.btnRefrash.PerformClick()
+        Assert.Equal(Color.Red, f.tvMix.Nodes(0).ForeColor)
+        Assert.Equal(Color.Red, Field(f, "myText")(0, 0, 3).ForeColor)
         f.Close()
     End Sub
 
@@ -84,7 +88,22 @@ Public Class MainWindowTests
         f.btnRefrash.PerformClick()
         Assert.Equal("50", Field(f, "trN")(2, 0, 9))
         Assert.Equal("50", Field(f, "myText")(2, 0, 3).Text)
+        ' The root's own limit is kept too.
+        Field(f, "myText")(0, 0, 1).Text = "130"
+        f.btnRefrash.PerformClick()
+        Assert.Equal("130", Field(f, "myText")(0, 0, 1).Text)
         f.Close()
+    End Sub
+
+    ' 公式変更 on node, taking the recipe that pick chooses.
+    Private Sub ChangeRecipe(f As Form1, node As TreeNode, pick As Func(Of MixChange, RadioButton))
+        f.tvMix.SelectedNode = node
+        Answering(Sub() f.btnRecipe.PerformClick(),
+                  Sub(d)
+                      Dim change = CType(d, MixChange)
+                      pick(change).Checked = True
+                      change.btnOK.PerformClick()
+                  End Sub)
     End Sub
 
     <Fact>
@@ -97,17 +116,23 @@ Public Class MainWindowTests
         f.btnRefrash.PerformClick()
         f.tvMix.SelectedNode = f.tvMix.Nodes(0).Nodes(1).Nodes(0).Nodes(0)
         f.btnFin.PerformClick()
-        f.tvMix.SelectedNode = f.tvMix.Nodes(0).Nodes(0)
-        Answering(Sub() f.btnRecipe.PerformClick(),
-                  Sub(d)
-                      Dim change = CType(d, MixChange)
-                      change.rb1.Checked = True
-                      change.btnOK.PerformClick()
-                  End Sub)
+        ' ワーム under リザード has no parts, its main core being below level 30; its one recipe
+        ' can still be taken.
+        ChangeRecipe(f, f.tvMix.Nodes(0).Nodes(0).Nodes(0).Nodes(0), Function(c) c.rb0)
+        Assert.Equal({"スライム", "バット"}, f.tvMix.Nodes(0).Nodes(0).Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        ChangeRecipe(f, f.tvMix.Nodes(0).Nodes(0), Function(c) c.rb1)
         Assert.Equal("グリフォン", f.tvMix.Nodes(0).Nodes(0).Nodes(0).Text)
         Assert.Equal({"ファルコン", "ウルフ"}, f.tvMix.Nodes(0).Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        ' スライム went with リザード, and so did its panel.
+        Assert.DoesNotContain("スライム", f.TreePanel.Controls.OfType(Of Panel)().Where(Function(p) p.Visible).Select(Function(p) p.Controls(0).Text))
         Dim trN = Field(f, "trN")
         Assert.Equal({"ワーム", "1", "40"}, {trN(3, 256, 0), trN(3, 256, 10), trN(3, 256, 8)})
+        ' Back to リザード: its ワーム has no parts again, and the slots スライム and バット left
+        ' hold nothing that 逆算 would work on, so ワーム keeps the training level it is given.
+        ChangeRecipe(f, f.tvMix.Nodes(0).Nodes(0), Function(c) c.rb0)
+        Field(f, "myText")(0, 0, 3).Value = 90
+        Answering(Sub() f.btnLevelCal.PerformClick())
+        Assert.NotEqual("0", trN(3, 0, 8))
         f.Close()
     End Sub
 

@@ -48,6 +48,25 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Sub SearchFiltersTheFormulaListByName()
+        NewData()
+        Dim f = StartMain()
+        f.MIX公式ToolStripMenuItem.PerformClick()
+        Dim window = Application.OpenForms.OfType(Of CoreList)().Last()
+        Dim view As DataView = CType(Field(window, "dt"), DataTable).DefaultView
+        ' The grid's row for a new entry is in the view too.
+        Dim found = Function() view.Cast(Of DataRowView)().Count(Function(r) Not r.IsNew)
+        ' ドラゴン by its main core, and both ワイバーン rows.
+        window.txtCoreName.Text = "ワイバーン"
+        Assert.Equal(3, found())
+        ' Brackets, * and % are matched as themselves.
+        window.txtCoreName.Text = "[ワ*%]"
+        Assert.Equal(0, found())
+        window.Close()
+        f.Close()
+    End Sub
+
+    <Fact>
     Sub SyncButtonBringsNewRowsIntoTheFormulaList()
         NewData()
         Dim f = StartMain()

@@ -50,42 +50,61 @@ Public Class ToolTests
         Dim f = StartMain()
         f.装備素材コアToolStripMenuItem.PerformClick()
         Dim gear = Application.OpenForms.OfType(Of GearList)().Single()
-        gear.btnAdd.PerformClick()
-        gear.btnAdd.PerformClick()
+        For i = 1 To 4
+            gear.btnAdd.PerformClick()
+        Next
         gear.dgvList(0, 0).Value = "剣"
-        gear.dgvList(0, 1).Value = "盾"
-        gear.dgvList(1, 1).Value = "ゴーレム"
+        gear.dgvList(1, 1).Value = "ストーン"
+        gear.dgvList(0, 2).Value = "盾"
+        gear.dgvList(1, 2).Value = "ゴーレム"
+        gear.dgvList(0, 3).Value = "槍"
+        ' The row with no name yet does not end the list.
         gear.btnRefrash.PerformClick()
+        ' 剣 goes by its selected row, 槍 by its current cell.
         gear.dgvList.Rows(0).Selected = True
+        gear.btnDelete.PerformClick()
+        gear.dgvList.ClearSelection()
+        gear.dgvList.CurrentCell = gear.dgvList(0, 2)
         gear.btnDelete.PerformClick()
         gear.btnRefrash.PerformClick()
         gear.Close()
         f.装備素材コアToolStripMenuItem.PerformClick()
         gear = Application.OpenForms.OfType(Of GearList)().Single()
-        Assert.Equal({"盾", "ゴーレム"}, {gear.dgvList(0, 0).Value, gear.dgvList(1, 0).Value})
-        Assert.DoesNotContain("剣", gear.dgvList.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+        Assert.Equal({"", "ストーン", "盾", "ゴーレム"}, {gear.dgvList(0, 0).Value, gear.dgvList(1, 0).Value, gear.dgvList(0, 1).Value, gear.dgvList(1, 1).Value})
+        Dim names = gear.dgvList.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value))
+        Assert.DoesNotContain("剣", names)
+        Assert.DoesNotContain("槍", names)
         f.Close()
+    End Sub
+
+    Private Sub ApplySettings(f As Form1, floor As Integer)
+        Answering(Sub() f.設定ToolStripMenuItem.PerformClick(),
+                  Sub(d)
+                      Dim setup = CType(d, Setup)
+                      setup.numFloor.Value = floor
+                      setup.numWindowSizeX.Value = 1000
+                      setup.numWindowSizeY.Value = 900
+                      setup.btnUpdate.PerformClick()
+                      setup.Close()
+                  End Sub)
     End Sub
 
     <Fact>
     Sub SettingsAreWrittenAndApplied()
         NewData()
         Dim f = StartMain()
-        Answering(Sub() f.設定ToolStripMenuItem.PerformClick(),
-                  Sub(d)
-                      Dim setup = CType(d, Setup)
-                      setup.numFloor.Value = 7
-                      setup.numWindowSizeX.Value = 1000
-                      setup.numWindowSizeY.Value = 900
-                      setup.btnUpdate.PerformClick()
-                      setup.Close()
-                  End Sub)
+        ApplySettings(f, 7)
         Assert.Equal(7, Field(f, "fl"))
         Assert.Equal(New Size(1000, 900), f.Size)
         Dim again As New Setup
         again.Show()
         Assert.Equal(7D, again.numFloor.Value)
         again.Close()
+        ' A built tree keeps the depth it was built with.
+        CreateTree(f, "ドラゴン")
+        ApplySettings(f, 5)
+        Answering(Sub() f.btnRefrash.PerformClick())
+        Assert.Equal("72", Field(f, "trN")(0, 0, 9))
         f.Close()
     End Sub
 End Class
