@@ -174,7 +174,7 @@ Public Class CoreList
                                       DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss"))
         Try
             ' This value is sent as last_update on the next sync.
-            File.WriteAllText(INI.CoreListImoprtLogPath, lastUpdate, System.Text.Encoding.UTF8)
+            File.WriteAllText(INI.CoreListImportLogPath, lastUpdate, System.Text.Encoding.UTF8)
         Catch ex As Exception
             MessageBox.Show("ログ書き出しに失敗しました。")
         End Try
@@ -208,12 +208,12 @@ Public Class CoreList
     End Sub
 
     Private Async Sub CoreListAPIImport()
-        ' CoreListImoprtLogPath に記録された日時を取得してサーバーに渡す
+        ' CoreListImportLogPath に記録された日時を取得してサーバーに渡す
         Dim logText As String = ""
         Try
-            If File.Exists(INI.CoreListImoprtLogPath) Then
+            If File.Exists(INI.CoreListImportLogPath) Then
                 ' A read failure is ignored, and an empty last_update is sent.
-                logText = File.ReadAllText(INI.CoreListImoprtLogPath, System.Text.Encoding.UTF8).Trim()
+                logText = File.ReadAllText(INI.CoreListImportLogPath, System.Text.Encoding.UTF8).Trim()
             End If
         Catch
         End Try

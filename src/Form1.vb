@@ -177,7 +177,7 @@ Public Class Form1
         Try
             ' This text is sent back as last_update on the next start, and a status of "uptodate"
             ' then loads the saved list instead of new data.
-            File.WriteAllText(INI.CoreListImoprtLogPath, logStr, System.Text.Encoding.UTF8)
+            File.WriteAllText(INI.CoreListImportLogPath, logStr, System.Text.Encoding.UTF8)
         Catch ex As Exception
             MessageBox.Show("ログ書き出しに失敗しました。")
         End Try
@@ -2042,8 +2042,8 @@ Creater:renlavia
         ' 前回の更新日時を取得
         Dim lastUpdate As String = ""
         Try
-            If File.Exists(INI.CoreListImoprtLogPath) Then
-                lastUpdate = File.ReadAllText(INI.CoreListImoprtLogPath, System.Text.Encoding.UTF8).Trim()
+            If File.Exists(INI.CoreListImportLogPath) Then
+                lastUpdate = File.ReadAllText(INI.CoreListImportLogPath, System.Text.Encoding.UTF8).Trim()
             End If
         Catch ex As Exception
         End Try

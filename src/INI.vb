@@ -15,7 +15,7 @@ Module INI
     Public imageDir As String = System.IO.Path.Combine(strPath, "Data", "pic")
     Public GearListPath As String = System.IO.Path.Combine(strPath, "Data", "GearList.dat")
     Public UserCheckPath As String = System.IO.Path.Combine(strPath, "Data", "UserCheck.txt")
-    Public CoreListImoprtLogPath As String = System.IO.Path.Combine(strPath, "Data", "ImportLog.txt")
+    Public CoreListImportLogPath As String = System.IO.Path.Combine(strPath, "Data", "ImportLog.txt")
 
 
 End Module

@@ -16,7 +16,7 @@ Friend Module Harness
         INI.SetupPath = Path.Combine(dir, "Setup.dat")
         INI.CoreListPath = Path.Combine(dir, "CoreList.dat")
         INI.GearListPath = Path.Combine(dir, "GearList.dat")
-        INI.CoreListImoprtLogPath = Path.Combine(dir, "ImportLog.txt")
+        INI.CoreListImportLogPath = Path.Combine(dir, "ImportLog.txt")
         INI.imageDir = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "pic")
         If ServerData Is Nothing Then
             ServerData = Path.Combine(dir, "cores.json")

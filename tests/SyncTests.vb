@@ -13,14 +13,14 @@ Public Class SyncTests
     Sub StartStoresNewerRowsAndTheirTime()
         NewData()
         Dim f = StartMain()
-        Assert.Equal("2026/09/21 12:00:00", File.ReadAllText(INI.CoreListImoprtLogPath).Trim())
+        Assert.Equal("2026/09/21 12:00:00", File.ReadAllText(INI.CoreListImportLogPath).Trim())
         ' ECs a recipe lacks arrive as "0", and a drop-only flag given as "true" is stored as "1".
         Assert.Equal({"ゴーレム", "ストーン", "0", "アイアン", "0", "0", "60", "8"}, Row(f, "ゴーレム"))
         Assert.Equal("1", Row(f, "アイアン")(5))
         f.Close()
         PublishNewerData()
         f = StartMain()
-        Assert.Equal("2026/10/01 09:00:00", File.ReadAllText(INI.CoreListImoprtLogPath).Trim())
+        Assert.Equal("2026/10/01 09:00:00", File.ReadAllText(INI.CoreListImportLogPath).Trim())
         Assert.Equal("80", Row(f, "ヒドラ")(6))
         f.Close()
     End Sub
@@ -42,7 +42,7 @@ Public Class SyncTests
         StartMain().Close()
         PublishNewerData()
         Dim f = StartMain(Sub(d) d.DialogResult = DialogResult.No)
-        Assert.Equal("2026/09/21 12:00:00", File.ReadAllText(INI.CoreListImoprtLogPath).Trim())
+        Assert.Equal("2026/09/21 12:00:00", File.ReadAllText(INI.CoreListImportLogPath).Trim())
         Assert.Equal("100", Row(f, "ドラゴン")(6))
         f.Close()
     End Sub
@@ -80,7 +80,7 @@ Public Class SyncTests
                       PumpUntil(Function() table.Rows.Count = 15)
                   End Sub)
         Assert.Equal("ヒドラ", table.Rows(14)(0))
-        Assert.Equal("2026/10/01 09:00:00", File.ReadAllText(INI.CoreListImoprtLogPath).Trim())
+        Assert.Equal("2026/10/01 09:00:00", File.ReadAllText(INI.CoreListImportLogPath).Trim())
         ' Up to date now: the list stays as it is.
         Dim told As Boolean = False
         Answering(Sub()
