@@ -81,11 +81,11 @@ Public Class CoreList
                 'DATファイルを読み込む
                 Using br As New BinaryReader(File.Open(INI.CoreListPath, FileMode.Open))
                     ' 読み込み対象のバイナリーファイルを開ける
-                    For row = 0 To CoreList.GetLength(0) - 1
-                        For column = 0 To CoreList.GetLength(1) - 1
+                    For column = 0 To CoreList.GetLength(0) - 1
+                        For row = 0 To CoreList.GetLength(1) - 1
                             ' Reading stops at end of stream. Any cell not read stays Nothing.
                             If br.BaseStream.Position < br.BaseStream.Length Then
-                                CoreList(row, column) = br.ReadString()
+                                CoreList(column, row) = br.ReadString()
                                 ' 文字列を読み込む
                             End If
                         Next
@@ -150,12 +150,12 @@ Public Class CoreList
         Try
             ' FileMode.Create replaces any existing file.
             Using bw As New BinaryWriter(File.Open(INI.CoreListPath, FileMode.Create))
-                For row = 0 To CoreList.GetLength(0) - 1
-                    For column = 0 To CoreList.GetLength(1) - 1
-                        If String.IsNullOrEmpty(CoreList(row, column)) Then
+                For column = 0 To CoreList.GetLength(0) - 1
+                    For row = 0 To CoreList.GetLength(1) - 1
+                        If String.IsNullOrEmpty(CoreList(column, row)) Then
                             bw.Write("")
                         Else
-                            bw.Write(CoreList(row, column))
+                            bw.Write(CoreList(column, row))
                         End If
                     Next
                 Next

@@ -190,14 +190,14 @@ Public Class Form1
             Dim stData As String = INI.CoreListPath
             If File.Exists(stData) Then
                 Using R As New BinaryReader(File.Open(stData, FileMode.Open))
-                    For templvl As Integer = 0 To CoreList.GetLength(0) - 1
-                        For maindata As Integer = 0 To CoreList.GetLength(1) - 1
+                    For col As Integer = 0 To CoreList.GetLength(0) - 1
+                        For row As Integer = 0 To CoreList.GetLength(1) - 1
                             ' A file shorter than the grid fills the remaining cells with ""
                             ' instead of failing.
                             If R.BaseStream.Position < R.BaseStream.Length Then
-                                CoreList(templvl, maindata) = R.ReadString
+                                CoreList(col, row) = R.ReadString
                             Else
-                                CoreList(templvl, maindata) = ""
+                                CoreList(col, row) = ""
                             End If
                         Next
                     Next
