@@ -62,7 +62,7 @@ Public Class Form1
     Private CreatLowLevel As Integer = 30
     Private ListLowLevel As Integer = 120
     Private myPanel(12, 1200) As Panel
-    Private myCombo(12, 1200) As CheckBox
+    Private myCheck(12, 1200) As CheckBox
     Private myLabel(12, 1200, 4) As Label
     Private myText(12, 1200, 4) As NumericUpDown
     Private myRadio(12, 1200, 3) As RadioButton
@@ -599,21 +599,21 @@ Public Class Form1
             myPanel(X, Y).BorderStyle = BorderStyle.Fixed3D
 
             '_______________チェックボックス作成______________
-            myCombo(X, Y) = New CheckBox
-            myCombo(X, Y).Size = New Size(140, 20)
-            myCombo(X, Y).Location = New Point(5, 5)
-            myCombo(X, Y).Text = trN(X, Y, 0)
+            myCheck(X, Y) = New CheckBox
+            myCheck(X, Y).Size = New Size(140, 20)
+            myCheck(X, Y).Location = New Point(5, 5)
+            myCheck(X, Y).Text = trN(X, Y, 0)
             ' The drop-only and completed fields are strings converted to Boolean, so they must
             ' hold numeric text.
             If trN(X, Y, 5) Then                            'Dropの判定
-                myCombo(X, Y).BackColor = colorDrop         'ドロップ限定色に変更
+                myCheck(X, Y).BackColor = colorDrop         'ドロップ限定色に変更
             End If
             If trN(X, Y, 10) Then                           '完成の判定
-                myCombo(X, Y).Checked = True
+                myCheck(X, Y).Checked = True
             Else
-                myCombo(X, Y).Checked = False
+                myCheck(X, Y).Checked = False
             End If
-            myPanel(X, Y).Controls.Add(myCombo(X, Y))       'パネルにチェックボックスを貼り付け
+            myPanel(X, Y).Controls.Add(myCheck(X, Y))       'パネルにチェックボックスを貼り付け
 
             '_______________レベルテキスト作成______________
             For tmp As Integer = 0 To 3
@@ -768,11 +768,11 @@ Public Class Form1
             myPanel(X, Y).Location = New Point(50 + (Col * 300), 50 + (Row * 140))
             myPanel(X, Y).Visible = True
 
-            myCombo(X, Y).Text = trN(X, Y, 0)                                                   'name
+            myCheck(X, Y).Text = trN(X, Y, 0)                                                   'name
             If trN(X, Y, 10) Then
-                myCombo(X, Y).Checked = True
+                myCheck(X, Y).Checked = True
             Else
-                myCombo(X, Y).Checked = False
+                myCheck(X, Y).Checked = False
             End If                                 'creatの判定
             myText(X, Y, 0).Text = CInt(trN(X, Y, 6))                                           '基本レベル
             myText(X, Y, 1).Text = CInt(trN(X, Y, 7))                                           '限界レベル

@@ -28,7 +28,7 @@ Public Class MainWindowTests
         Assert.Equal(0, root.Nodes(0).Nodes(1).Nodes.Count)
         Assert.Equal("ワーム", root.Nodes(1).Nodes(0).Nodes(0).Text)
         Assert.Equal(0, root.Nodes(1).Nodes(0).Nodes(0).Nodes.Count)
-        Assert.Equal("ワーム", Field(f, "myCombo")(3, 256).Text)
+        Assert.Equal("ワーム", Field(f, "myCheck")(3, 256).Text)
         f.Close()
     End Sub
 
