@@ -1224,10 +1224,10 @@ Public Class Form1
             trN(0, 0, 13) = myComent(0, 0).Text
 
             For lvl As Integer = 0 To fl - 1
-                Dim JPG As Integer = 2 ^ (fl - lvl - 1)
+                Dim Interval As Integer = 2 ^ (fl - lvl - 1)
                 Dim maindata As Integer = 0  '各段の何段目か
                 Dim subdata As Integer = 0
-                For count As Integer = 0 To JPG - 1
+                For count As Integer = 0 To Interval - 1
                     maindata = (2 ^ (lvl + 1)) * count
                     subdata = maindata + (2 ^ lvl)
                     If trN(fl - lvl, maindata, 0) <> "" Then
