@@ -201,7 +201,7 @@ Public Class CoreList
     ''' <summary>
     ''' フォームのロードイベント
     ''' </summary>
-    Private Async Sub CoreList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CoreList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The columns must exist before CoreListImport adds eight-value rows.
         dgvViewSetting()
         CoreListImport()

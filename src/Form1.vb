@@ -253,8 +253,8 @@ Public Class Form1
         g.FillRectangle(Brushes.White, 0, 0, w, h)
 
         ' 元の画像のアスペクト比を計算
-        Dim ws As Double = CType(w, Double) / CType(image.Width, Double)
-        Dim hs As Double = CType(h, Double) / CType(image.Height, Double)
+        Dim ws As Double = w / image.Width
+        Dim hs As Double = h / image.Height
         ' アスペクト比を維持するように整形
         ' 画像全体が収まるように小さい方を採用
         Dim sc As Double = Math.Min(ws, hs)
@@ -447,7 +447,6 @@ Public Class Form1
                 Dim maindata As Integer = 0                     '各段の何段目か
 
                 Dim odata As Integer = 0                        '上需要数
-                Dim subv As Integer = 2 ^ (fl - templvl)        '前の段から子を算出する変数
 
                 For subdata As Double = 0 To (2 ^ (templvl - 1)) - 1
                     ' A pair is added only when the parent exists, is not drop-only and the main
@@ -549,7 +548,6 @@ Public Class Form1
                 Dim maindata As Integer = 0                     '各段の何段目か
 
                 Dim odata As Integer = 0                        '上需要数
-                Dim subv As Integer = 2 ^ (fl - templvl)        '前の段から子を算出する変数
 
                 For subdata As Double = 0 To (2 ^ (templvl - 1)) - 1
                     If trN(templvl - 1, odata, 0) <> "" And trN(templvl - 1, odata, 5) = "0" And trN(templvl, maindata, 0) <> "" Then
@@ -587,7 +585,6 @@ Public Class Form1
             ' A slot that already has a panel is left as it is; TreeAreaPosition updates its
             ' contents.
             If myPanel(X, Y) IsNot Nothing Then Return
-            Dim LocH As Integer = Row * 70
 
             '_______________パネル作成______________
             myPanel(X, Y) = New Panel
@@ -762,7 +759,6 @@ Public Class Form1
     'パネルを削除（位置を移動）
     Private Sub TreeAreaPosition(ByVal X As Integer, ByVal Y As Integer, ByVal Col As Integer, ByVal Row As Integer)
         Try
-            Dim LocH As Integer = Row * 70
             ' Positions are recomputed each time because hiding a completed subtree moves every
             ' row below it.
             myPanel(X, Y).Location = New Point(50 + (Col * 300), 50 + (Row * 140))
@@ -850,7 +846,6 @@ Public Class Form1
     'パネルのデータを更新
     Private Sub TreeAreaPosition_Level(ByVal X As Integer, ByVal Y As Integer, ByVal Col As Integer, ByVal Row As Integer)
         Try
-            Dim LocH As Integer = Row * 70
             For tmp As Integer = 0 To 3
                 Select Case tmp
                     Case 0
@@ -999,7 +994,6 @@ Public Class Form1
                 Dim maindata As Integer = 0                     '各段の何段目か
 
                 Dim odata As Integer = 0                        '上需要数
-                Dim subv As Integer = 2 ^ (fl - templvl)        '前の段から子を算出する変数
 
                 For subdata As Double = 0 To (2 ^ (templvl - 1)) - 1
                     If trN(templvl - 1, odata, 0) <> "" And trN(templvl - 1, odata, 5) = "0" And trN(templvl, maindata, 0) <> "" Then
@@ -1061,7 +1055,7 @@ Public Class Form1
             Dim min As Integer = CInt(Math.Floor((MV + SV) * 0.5))
             Dim mainp As Integer = CInt(Math.Floor(MV / MM * 100))
             Dim subp As Integer = CInt(Math.Floor(SV / SM * 100))
-            Dim average As Integer = CInt(Math.Floor(CInt(Math.Floor((mainp + subp) / 2)) / 10))
+            Dim average As Integer = CInt(Math.Floor(Math.Floor((mainp + subp) / 2) / 10))
             Return min + average
         Catch ex As Exception
 
@@ -1099,7 +1093,7 @@ Public Class Form1
                         ' The limit level is capped at base + 75, and the capped value is written
                         ' back into trN and used below.
                         If Minlvl(0) + 75 < Maxlvl(0) Then
-                            trN(fl - templvl, maindata, 7) = CInt(Minlvl(0) + 75)
+                            trN(fl - templvl, maindata, 7) = Minlvl(0) + 75
                             Maxlvl(0) = Minlvl(0) + 75
                         End If
                         ' The level fed into the formula is the training level once it has reached
@@ -1109,7 +1103,7 @@ Public Class Form1
                         If Minlvl(0) <= Maxlvl(1) Then
                             If Maxlvl(1) > Maxlvl(0) Then
                                 Minlvl(1) = Maxlvl(0)
-                                trN(fl - templvl, maindata, 8) = CInt(Maxlvl(0))
+                                trN(fl - templvl, maindata, 8) = Maxlvl(0)
                             Else
                                 Minlvl(1) = Maxlvl(1)
                             End If
@@ -1123,7 +1117,7 @@ Public Class Form1
                         If Minlvl(0) + 25 <= Maxlvl(0) Then
                             Maxlvl(1) = Maxlvl(0)
                         Else
-                            Maxlvl(1) = CInt(Minlvl(0) + 25)
+                            Maxlvl(1) = Minlvl(0) + 25
                         End If
                         ' A drop-only core is not crafted, so its completion level is taken to be
                         ' its base level.
@@ -1138,13 +1132,13 @@ Public Class Form1
                         subMaxlvl(1) = CInt(trN(fl - templvl, subdata, 8))
                         subMaxlvl(2) = CInt(trN(fl - templvl, subdata, 9))
                         If subMinlvl(0) + 75 < subMaxlvl(0) Then
-                            trN(fl - templvl, subdata, 7) = CInt(subMinlvl(0) + 75)
+                            trN(fl - templvl, subdata, 7) = subMinlvl(0) + 75
                             subMaxlvl(0) = subMinlvl(0) + 75
                         End If
                         If subMinlvl(0) <= subMaxlvl(1) Then
                             If subMaxlvl(1) > subMaxlvl(0) Then
                                 subMinlvl(1) = subMaxlvl(0)
-                                trN(fl - templvl, subdata, 8) = CInt(subMaxlvl(0))
+                                trN(fl - templvl, subdata, 8) = subMaxlvl(0)
                             Else
                                 subMinlvl(1) = subMaxlvl(1)
                             End If
@@ -1156,7 +1150,7 @@ Public Class Form1
                         If subMinlvl(0) + 25 <= subMaxlvl(0) Then
                             subMaxlvl(1) = subMaxlvl(0)
                         Else
-                            subMaxlvl(1) = CInt(subMinlvl(0) + 25)
+                            subMaxlvl(1) = subMinlvl(0) + 25
                         End If
                         If trN(fl - templvl, subdata, 5) <> "0" Then
                             trN(fl - templvl, subdata, 9) = trN(fl - templvl, subdata, 6)
@@ -1553,7 +1547,7 @@ Public Class Form1
             ' (tmp = 1), and be2 is the selected core's own index.
             Dim ae1 As Integer = Snum + 1
             Dim ae2 As Integer = Ytmp(Snum) + (2 ^ (fl - (Snum + 1))) * tmp
-            Dim be2 As Integer = Ytmp(Snum) + (2 ^ (fl - (Snum + 1))) * 0
+            Dim be2 As Integer = Ytmp(Snum)
             'ここまでorder設定
             Cnt = 0
             'namelist置き換え
