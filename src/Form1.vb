@@ -187,9 +187,8 @@ Public Class Form1
     '基礎コアリストの読み込み
     Private Sub CoreListImport()
         Try
-            Dim stData As String = INI.CoreListPath
-            If File.Exists(stData) Then
-                Using R As New BinaryReader(File.Open(stData, FileMode.Open))
+            If File.Exists(INI.CoreListPath) Then
+                Using R As New BinaryReader(File.Open(INI.CoreListPath, FileMode.Open))
                     For col As Integer = 0 To CoreList.GetLength(0) - 1
                         For row As Integer = 0 To CoreList.GetLength(1) - 1
                             ' A file shorter than the grid fills the remaining cells with ""
@@ -1259,10 +1258,9 @@ Public Class Form1
         ' The file is trN written as length-prefixed strings, field within index within level,
         ' with no header. It must contain exactly 10 x 2001 x 21 strings, so it only matches these
         ' array sizes.
-        Dim rec_LoadFile As String = RecipePath
-        If File.Exists(rec_LoadFile) Then
+        If File.Exists(RecipePath) Then
             Array.Clear(trN, 0, trN.Length)
-            Using R As New BinaryReader(File.Open(rec_LoadFile, FileMode.Open))
+            Using R As New BinaryReader(File.Open(RecipePath, FileMode.Open))
                 For templvl As Integer = 0 To trN.GetLength(0) - 1
                     For maindata As Integer = 0 To trN.GetLength(1) - 1                         'レベルリング
                         For subdata As Integer = 0 To trN.GetLength(2) - 1
